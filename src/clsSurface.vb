@@ -1,0 +1,44 @@
+Imports cspModCommon.modCommon
+Imports cspVarSetup.clsVarSetup
+
+Public Class clsSurface
+    Sub New()
+    End Sub
+    Public Sub AgreementLoad(mUsrR As userRecord)
+        ' Must be set before the form is shown; its list is filtered by this user's ID.
+        modSurface.mUsrR = mUsrR
+        Dim aForm As New frmMain
+        aForm.ShowDialog()
+    End Sub
+    Public Shared Sub HTML_Load(mrfCode As String)
+        Dim aForm As New frm동의서편집(mrfCode)
+        aForm.ShowDialog()
+    End Sub
+End Class
+
+Public Class SettingManager
+    Private Const key As String = "TabletPc"
+
+    Private Shared ReadOnly Property IniFIlePath() As String
+        Get
+            ' Resolved against the current working directory, not the executable's folder.
+            Return IO.Path.Combine(Environment.CurrentDirectory(), "SuClient.ini")
+        End Get
+    End Property
+
+    Public Shared Property ComputerName() As String
+        Get
+            ' The INI value wins; a blank or whitespace value falls back to the application
+            ' setting.
+            Dim iniValue As String = IniFile_Read(IniFIlePath, key, "ComputerName")
+            If Not [String].IsNullOrWhiteSpace(iniValue) Then
+                Return iniValue
+            End If
+            Return New My.MySettings().link_computerName
+        End Get
+        Set
+            IniFile_Write(IniFIlePath, key, "ComputerName", value)
+        End Set
+    End Property
+
+End Class
