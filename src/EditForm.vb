@@ -1,5 +1,5 @@
-Imports cspModCommon
-Imports cspVarSetup
+Imports pelnodexModCommon
+Imports pelnodexVarSetup
 
 Public Class EditForm
     Inherits FormLoadBase

@@ -1,4 +1,4 @@
-Imports cspVarSetup.clsVarSetup
+Imports pelnodexVarSetup.clsVarSetup
 
 Public MustInherit Class FormLoadBase
 

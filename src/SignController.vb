@@ -1,5 +1,5 @@
 Imports System.ComponentModel
-Imports cspControls
+Imports pelnodexControls
 Imports FarPoint.Win.Spread
 
 Public Class SignController
@@ -28,7 +28,7 @@ Public Class SignController
 
         focusTimer = New Timer
         focusTimer.Start()
-        Dim signCtrl As cspControls.userSign = uSign.UserSign1
+        Dim signCtrl As pelnodexControls.userSign = uSign.UserSign1
         ' The pad's screen position is taken once here; the clamp below keeps using it even if the
         ' pad later moves.
         Dim s As Point = uSign.UserSign1.PointToScreen(New Point(0, 0))

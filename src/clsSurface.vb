@@ -1,5 +1,5 @@
-Imports cspModCommon.modCommon
-Imports cspVarSetup.clsVarSetup
+Imports pelnodexModCommon.modCommon
+Imports pelnodexVarSetup.clsVarSetup
 
 Public Class clsSurface
     Sub New()

@@ -1,6 +1,6 @@
-Imports cspControls
-Imports cspModCommon
-Imports cspVarSetup.clsVarSetup
+Imports pelnodexControls
+Imports pelnodexModCommon
+Imports pelnodexVarSetup.clsVarSetup
 Imports Microsoft.VisualBasic.ApplicationServices
 
 Public Class frmMain
@@ -119,6 +119,7 @@ Public Class frmMain
     End Sub
 
     Private Sub tablet_timer_ChartLoad(info As TabletPC.PatientLoadDemon.Info) Handles tabletDemon.ChartLoad
+        ClosePatientLoadingMessage()
 
         ' The patient is switched first, then the form opens for today since no date is passed.
         Navigate.GotoMain(info.chart, Nothing)

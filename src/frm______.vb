@@ -60,7 +60,7 @@ AND (1<>1
 
         With Me
             .sv.RowCount += list.Count
-            For Each data In list
+            For Each data As WjModel In list
                 idx += 1
                 With .sv
                     ' The row's model is kept in column 0's Tag, and CellClick reads it back.
