@@ -290,7 +290,6 @@ Namespace FarPoint.Win.Spread
             If s.Columns(c).Locked OrElse s.OperationMode = OperationMode.RowMode OrElse
                 s.OperationMode = OperationMode.ReadOnly OrElse TypeOf s.Cells(r, c).Value Is Image Then Return
             editCell = s.Cells(r, c)
-            editor.Font?.Dispose()
             editor.Font = s.ZoomFont(s.ZoomFactor)
             editor.Bounds = CellBounds(r, c)
             editor.Text = editCell.Text
