@@ -40,6 +40,7 @@ Public Class frm동의서편집
         ecfKey.Xml = Nothing
         ecfKey.imageExists = False
         chkComplete.Checked = False
+        SetView(False)
     End Sub
 
     Private Sub frmHTML_Load(sender As Object, e As EventArgs) Handles MyBase.Load
