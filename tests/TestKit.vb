@@ -15,6 +15,7 @@ Module TestKit
     Public ReadOnly Doctor As New userRecord With {.ID = "doctor", .Part = "9"}
     Public ReadOnly Nurse As New userRecord With {.ID = "nurse", .Part = "1"}
     Private failure As Exception
+    Private ReadOnly pending As New List(Of Timer)
 
     Function Ymd(Optional days As Integer = 0) As String
         Return Date.Today.AddDays(days).ToString("yyyyMMdd")
@@ -72,7 +73,13 @@ Module TestKit
     ''' <summary>Runs start (which shows a modal screen); the steps registered before act on the screens.</summary>
     Sub Run(start As Action)
         failure = Nothing
-        start()
+        Try
+            start()
+        Finally
+            ' Steps still waiting belong to this run only.
+            pending.ForEach(Sub(t) t.Dispose())
+            pending.Clear()
+        End Try
         If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
     End Sub
 
@@ -85,6 +92,7 @@ Module TestKit
                 Dim form = Application.OpenForms.OfType(Of T).LastOrDefault(Function(f) f.Visible AndAlso ([when] Is Nothing OrElse [when](f)))
                 If form Is Nothing AndAlso (Now - started).TotalSeconds < 15 Then Return
                 timer.Dispose()
+                pending.Remove(timer)
                 Try
                     If form Is Nothing Then Throw New TimeoutException(GetType(T).Name & " was not shown")
                     act(form)
@@ -95,6 +103,7 @@ Module TestKit
                     Next
                 End Try
             End Sub
+        pending.Add(timer)
         timer.Start()
     End Sub
 
