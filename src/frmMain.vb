@@ -129,9 +129,8 @@ Public Class frmMain
     End Sub
 
     Private Sub ClosePatientLoadingMessage()
-        Dim messageBoxes = Application.OpenForms.Cast(Of Form).Where(Function(frm) frm.Name = "frmMessageBox")
-        ' The query is lazy and re-runs on each access, and a closed form leaves OpenForms, so the
-        ' loop takes the last match each time.
+        Dim messageBoxes = Application.OpenForms.Cast(Of Form).Where(Function(frm) frm.Name = "frmMessageBox").ToList()
+        ' A closed form leaves OpenForms, so the boxes are listed once before any is closed.
         For index = messageBoxes.Count - 1 To 0 Step -1
             messageBoxes(index).Close()
             messageBoxes(index).Dispose()
