@@ -83,8 +83,9 @@ AND (1<>1
     Private Sub spr_TopChange(sender As Object, e As FarPoint.Win.Spread.TopChangeEventArgs) Handles spr.TopChange
         Dim CurTopRowIndex = Me.spr.GetViewportBottomRow(0)
         If Me.sv.RowCount = CurTopRowIndex Then
-            ' The page index is rows loaded divided by 50. For example, 100 rows gives page 2.
-            Dim pageIdx = Me.sv.RowCount / spreadViewCount
+            ' The page index is rows loaded divided by 50, rounded up so a partly filled last page is not read
+            ' again. For example, 100 rows gives page 2, and 120 rows page 3.
+            Dim pageIdx = Math.Ceiling(Me.sv.RowCount / spreadViewCount)
             Me.ListLoad(searchText:=Me.txtSearch.Text?.Trim, limitCount:=pageIdx)
         End If
     End Sub
