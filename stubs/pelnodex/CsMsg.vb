@@ -59,6 +59,12 @@ Namespace pelnodexModCommon
             TryCast(AcceptButton, Control)?.Select()
         End Sub
 
+        ' Under Mono a form disposed inside its own modal loop never leaves ShowDialog, so a box that is still
+        ' modal is left to CsMsg.Show, which disposes it once the loop has ended.
+        Protected Overrides Sub Dispose(disposing As Boolean)
+            If Not Modal Then MyBase.Dispose(disposing)
+        End Sub
+
         Protected Overrides Sub OnKeyDown(e As KeyEventArgs)
             If e.KeyCode = Keys.Escape Then Close()
             MyBase.OnKeyDown(e)
