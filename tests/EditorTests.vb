@@ -155,7 +155,7 @@ Public Class EditorTests
                                                End Sub)
                          attr.PerformClick()
                          values.Add(spr.ActiveSheet.Cells(1, 1).Value)
-                         OnShown(Of Frm약속코드조회)(Sub(d) d.Close())
+                         OnShown(Of Frm약속코드조회)(Sub(d) Find(Of Button)(d, "btnBack").PerformClick())
                          attr.PerformClick()
                          values.Add(spr.ActiveSheet.Cells(1, 1).Value)
                          ClickCell(spr, 0, 1)

@@ -102,7 +102,7 @@ Public Class NavigationTests
                                  End Sub)
         Dim picked = False
         Run(Sub() picked = Navigate.Goto인적사항조회())
-        OnShown(Of frm인적사항조회)(Sub(f) f.Close())
+        OnShown(Of frm인적사항조회)(Sub(f) Find(Of Button)(f, "btnBack").PerformClick())
         Dim closed = True
         Run(Sub() closed = Navigate.Goto인적사항조회())
 

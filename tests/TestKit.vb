@@ -73,10 +73,15 @@ Module TestKit
     ''' <summary>Runs start (which shows a modal screen); the steps registered before act on the screens.</summary>
     Sub Run(start As Action)
         failure = Nothing
+        ' A screen still open after 60 s fails the run instead of hanging it.
+        Dim watchdog As New Timer With {.Interval = 60000}
+        AddHandler watchdog.Tick, Sub() Fail(New TimeoutException("the screens were not closed"))
+        watchdog.Start()
         Try
             start()
         Finally
             ' Steps still waiting belong to this run only.
+            watchdog.Dispose()
             pending.ForEach(Sub(t) t.Dispose())
             pending.Clear()
         End Try
@@ -97,14 +102,19 @@ Module TestKit
                     If form Is Nothing Then Throw New TimeoutException(GetType(T).Name & " was not shown")
                     act(form)
                 Catch ex As Exception
-                    If failure Is Nothing Then failure = ex
-                    For Each f In Application.OpenForms.Cast(Of Form).Reverse().ToList()
-                        f.Close()
-                    Next
+                    Fail(ex)
                 End Try
             End Sub
         pending.Add(timer)
         timer.Start()
+    End Sub
+
+    ''' <summary>Keeps the first failure of the run and closes every form, so the run ends.</summary>
+    Private Sub Fail(ex As Exception)
+        If failure Is Nothing Then failure = ex
+        For Each f In Application.OpenForms.Cast(Of Form).Reverse().ToList()
+            f.Close()
+        Next
     End Sub
 
     ''' <summary>Answers the next message box with its button n (1 = YES, 2 = NO) and hands its text to seen.</summary>
