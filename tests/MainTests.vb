@@ -10,7 +10,7 @@ Public Class MainTests
     End Sub
 
     <Fact>
-    Public Sub OpensTheFormsOpenToTheUserAndThePatientsSavedFormsNewestFirst()
+    Public Sub OpensTheFormsOpenToTheUserAndThePatientsSavedFormsNewestFirstFromEitherStart()
         AddForm("C001", "수술 동의서")
         AddForm("C002", "간호사 전용", users:="nurse")
         AddForm("C003", "검사 결과지", kind:="결과지")
@@ -26,8 +26,15 @@ Public Class MainTests
                                 f.Close()
                             End Sub)
         Run(Sub() Call New MainForm(Doctor, "00000001", Ymd()).Show())
+        Dim nurseCodes As String() = Nothing
+        OnShown(Of frmMain)(Sub(f)
+                                nurseCodes = Find(Of userList)(f, "uList").Controls.Find("lblTitle", True).Select(Function(l) l.Text).ToArray()
+                                f.Close()
+                            End Sub)
+        Run(Sub() Call New clsSurface().AgreementLoad(Nurse))
 
         Assert.Equal({"C001"}, codes)
+        Assert.Equal({"C001", "C002"}, nurseCodes)
         Assert.Equal({Ymd(-1), Ymd(-3)}.Select(Function(d) modCommon.sFormat(d, "0000년 00월 00일")), history)
         Assert.Equal("동의서", title)
         Assert.Equal("00000001", chart)
