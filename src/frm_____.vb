@@ -40,6 +40,7 @@ Public Class frm동의서편집
         ecfKey.Xml = Nothing
         ecfKey.imageExists = False
         chkComplete.Checked = False
+        pelnodexControls.CsCanvas.Controller.MainController.Instance.SetBitmapList({})
         SetView(False)
     End Sub
 
