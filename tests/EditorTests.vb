@@ -92,11 +92,11 @@ Public Class EditorTests
         Edit(Doctor, Sub(f)
                          For Each day In {0, 1, 0}
                              Find(Of UserDateTimeInput)(f, "dtiYmd").Value = Date.Today.AddDays(day)
-                             seen.Add($"{Sheet(f).Cells(1, 1).Value} {Find(Of CheckBox)(f, "chkComplete").Checked} {Find(Of Control)(f, "drawEdit").Visible}")
+                             seen.Add($"{Sheet(f).Cells(1, 1).Value} {Find(Of CheckBox)(f, "chkComplete").Checked} {Find(Of Control)(f, "drawEdit").Visible} {Pages(f).GetBitmapList().Count}")
                          Next
                      End Sub)
 
-        Assert.Equal({"메모 True True", " False False", "메모 True True"}, seen)
+        Assert.Equal({"메모 True True 1", " False False 0", "메모 True True 1"}, seen)
     End Sub
 
     <Fact>
