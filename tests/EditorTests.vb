@@ -243,10 +243,17 @@ Public Class EditorTests
     End Sub
 
     <Fact>
-    Public Sub RendersAKnownFormToABitmapAndNothingForAnUnknownCode()
-        Using known As New SpreadToBitmap("C001", "00000001", Ymd()), unknown As New SpreadToBitmap("X999", "00000001", Ymd())
-            Dim bmp = known.GetBitmap()
-            Assert.Contains(Enumerable.Range(0, bmp.Width * bmp.Height), Function(i) Dark(bmp, i Mod bmp.Width, i \ bmp.Width))
+    Public Sub RendersAKnownFormFilledForEachPatientToABitmapAndNothingForAnUnknownCode()
+        AddPatient("00000002", "김", "19900101", "", "")
+        Dim bitmaps = {"00000001", "00000002"}.Select(Function(chart)
+                                                          Using known As New SpreadToBitmap("C001", chart, Ymd())
+                                                              Return known.GetBitmap()
+                                                          End Using
+                                                      End Function).ToList()
+        Dim bmp = bitmaps(0), pixels = Enumerable.Range(0, bmp.Width * bmp.Height)
+        Assert.Contains(pixels, Function(i) Dark(bmp, i Mod bmp.Width, i \ bmp.Width))
+        Assert.Contains(pixels, Function(i) Dark(bmp, i Mod bmp.Width, i \ bmp.Width) <> Dark(bitmaps(1), i Mod bmp.Width, i \ bmp.Width))
+        Using unknown As New SpreadToBitmap("X999", "00000001", Ymd())
             Assert.Null(unknown.GetBitmap())
         End Using
     End Sub
