@@ -109,8 +109,8 @@ Public Class userInfo
             SuName = .Suname
             Sex = .Sex
             Age = .Nai
-            Jinchal = .Jinchal
-            Yuhyung = .Yuhyung
+            Jinchal = $"{.Jinchal} {jinchalMyungSeek2(.Jinchal, .Ymd, "", "", "", "")}"
+            Yuhyung = CodeMyungSeek("유형", .Yuhyung, False, "", False)
             Ymd = sFormat(.Ymd, "0000-00-00")
         End With
     End Sub
