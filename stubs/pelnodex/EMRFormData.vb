@@ -156,8 +156,9 @@ Namespace pelnodexModCommon
                 End Using
             End Function
 
-            ' Removes the saved form auto (its emrchartforms row and emrf<code> rows) and logs it.
+            ' Removes the saved form auto (its emrchartforms row and emrf<code> rows) and logs it; auto 0 (never saved) is left alone.
             Public Shared Sub Delete(mrfCode As String, user As userRecord, auto As Double)
+                If auto = 0 Then Return
                 Dim ecf = EMRChartFormsData.GetModel(auto)
                 If ecf.Auto = 0 Then Return
                 ecf.mrfCode = mrfCode
