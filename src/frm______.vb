@@ -82,7 +82,8 @@ AND (1<>1
 
     Private Sub spr_TopChange(sender As Object, e As FarPoint.Win.Spread.TopChangeEventArgs) Handles spr.TopChange
         Dim CurTopRowIndex = Me.spr.GetViewportBottomRow(0)
-        If Me.sv.RowCount = CurTopRowIndex Then
+        ' The bottom row index is zero-based, so the last loaded row is RowCount - 1.
+        If Me.sv.RowCount = CurTopRowIndex + 1 Then
             ' The page index is rows loaded divided by 50, rounded up so a partly filled last page is not read
             ' again. For example, 100 rows gives page 2, and 120 rows page 3.
             Dim pageIdx = Math.Ceiling(Me.sv.RowCount / spreadViewCount)

@@ -169,8 +169,9 @@ Namespace FarPoint.Win.Spread
             Return If(t = s.RowCount, Math.Max(0, t - 1), t)
         End Function
 
+        ' The zero-based index of the last row shown whole in the viewport.
         Public Function GetViewportBottomRow(viewportIndex As Integer) As Integer
-            Return Math.Min(mTop + RowsFitting(mTop), Sheet.RowCount)
+            Return Math.Min(mTop + RowsFitting(mTop), Sheet.RowCount) - 1
         End Function
 
         ' Called whenever the model changes: fits the scroll bars and repaints.
