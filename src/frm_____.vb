@@ -1,4 +1,4 @@
-Imports pelnodexModCommon
+﻿Imports pelnodexModCommon
 
 Public Class frm동의서편집
     Implements IForm, pelnodexControls.CsCanvas.Interface.IInkCanvas
@@ -87,12 +87,11 @@ Public Class frm동의서편집
             ecfKey.mrfCode = mrfCode
             ecfKey.mrfName = mrfModel.name
             ecfKey.Etc3 = mrfModel.etc3
-            ' Auto 0 marks the form as unsaved.
-            ecfKey.Auto = 0
+            ' Auto 0 marks a new form as unsaved; a saved form (oldForm True) keeps its record key.
+            If oldForm = False Then ecfKey.Auto = 0
 
-            ' Only a new form takes a YeonNO from GetMaxYeonNO and loads the template sheet. With
-            ' oldForm True, the saved YeonNO and date are kept and only the form metadata is
-            ' refreshed.
+            ' Only a new form takes a YeonNO from GetMaxYeonNO. With oldForm True, the saved
+            ' YeonNO and date are kept. Either way the template sheet is loaded.
             If oldForm = False Then
                 ecfKey.Ymd = ecfKey.Ymd
                 ecfKey.YeonNO = EMRFormData.HTML.GetMaxYeonNO(ecfKey.Ymd, mrfCode)
@@ -101,13 +100,11 @@ Public Class frm동의서편집
             pelnodexModCommon.EMRFormData.SetEMRChartFormModel_Injuk(ecfKey)
             pelnodexModCommon.EMRFormData.SetEMRChartFormModel_It(ecfKey)
             htmlFile = EMRFormData.FssFileCreate(mrfModel.file, mrfCode, ecfKey.Etc3)
-            If oldForm = False Then
-                EMRFormData.LoadFssFile(sprForm, htmlFile, ecfKey.AllowCellOverFlow)
+            EMRFormData.LoadFssFile(sprForm, htmlFile, ecfKey.AllowCellOverFlow)
 
-                xmlFile = EMRFormData.XmlFileCreate(mrfCode, mrfModel.xml)
+            xmlFile = EMRFormData.XmlFileCreate(mrfCode, mrfModel.xml)
 
-                EMRFormData.HTML.LoadXmlFile(ecfKey, xmlFile, mrfCode, sprForm, "1", mUsrR, 0, True, Nothing, ecfKey.Jinchal, ecfKey.Ymd, Nothing)
-            End If
+            EMRFormData.HTML.LoadXmlFile(ecfKey, xmlFile, mrfCode, sprForm, "1", mUsrR, 0, True, Nothing, ecfKey.Jinchal, ecfKey.Ymd, Nothing)
             ecfKey.Xml = mrfModel.xml
 
             OneFormLoad = True
@@ -153,9 +150,9 @@ Public Class frm동의서편집
             htmlFile = EMRFormData.FssFileCreate(emrfModel.file, mrfCode, ecfKey.Etc3)
             If IO.File.Exists(htmlFile) = False Then
                 OneFormLoad(mrfCode, True)
+            Else
+                EMRFormData.LoadFssFile(sprForm, htmlFile, ecfKey.AllowCellOverFlow)
             End If
-
-            EMRFormData.LoadFssFile(sprForm, htmlFile, ecfKey.AllowCellOverFlow)
 
             If emrfModel.image IsNot Nothing Then
                 ecfKey.imageExists = True

@@ -97,6 +97,16 @@ Public Class EditorTests
                      End Sub)
 
         Assert.Equal({"메모 True True 1", " False False 0", "메모 True True 1"}, seen)
+
+        ' A saved form whose sheet file is lost opens on the template and stays that record, so 삭제 removes it.
+        Sql("UPDATE emrfc001 SET emrf_file = NULL")
+        Dim lost = ""
+        Edit(Doctor, Sub(f)
+                         lost = $"{Sheet(f).Cells(0, 1).Value} {Find(Of CheckBox)(f, "chkComplete").Checked}"
+                         Press(f, "btnDelete")
+                     End Sub)
+        Assert.Equal("홍길동 True", lost)
+        Assert.StartsWith("0 ", Stored())
     End Sub
 
     <Fact>
