@@ -38,7 +38,10 @@ Public Class userList
     End Sub
 
     Public Sub Clear()
+        ' The removed tiles are disposed, so each reload releases the old ones.
+        Dim tiles = fpnl.Controls.Cast(Of Control).ToList()
         fpnl.Controls.Clear()
+        tiles.ForEach(Sub(tile) tile.Dispose())
     End Sub
     Private Sub AddClickEvent(ctrl As Control)
 

@@ -189,11 +189,13 @@ Public Class NavigationTests
     <Fact>
     Public Sub RefreshReloadsTheTopFormsLists()
         AddForm("C001", "수술 동의서")
-        Dim counts As New List(Of Integer)
+        Dim counts As New List(Of Integer), oldTileDisposed = False
         OnShown(Of frmMain)(Sub(f)
                                 counts.Add(Count(f, "uList_his"))
                                 AddSaved("00000001", 0)
+                                Dim oldTile = Find(Of Control)(Find(Of userList)(f, "uList"), "lblTitle")
                                 FormController.DataLoad()
+                                oldTileDisposed = oldTile.IsDisposed
                                 counts.Add(Count(f, "uList_his"))
                                 counts.Add(Count(f, "uList"))
                                 f.Close()
@@ -201,6 +203,7 @@ Public Class NavigationTests
         Run(Sub() Call New MainForm(Doctor, "00000001", Ymd()).Show())
 
         Assert.Equal({0, 1, 1}, counts)
+        Assert.True(oldTileDisposed)
     End Sub
 
     <Fact>
