@@ -14,6 +14,7 @@ Public Class EditForm
     Public Sub Show(mrfCode As String)
         Dim aForm As New frm동의서편집(mrfCode)
         aForm.ShowDialog()
+        aForm.Dispose()
     End Sub
 
 End Class

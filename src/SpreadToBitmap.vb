@@ -172,12 +172,14 @@ Public Class Navigate
         Dim frm = New frm환경설정()
         FormAdd(frm)
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
 
     Public Shared Sub Goto동의서편집(mrfCode As String)
         Dim frm = New frm동의서편집(mrfCode)
         FormAdd(frm)
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
 End Class
 
@@ -191,6 +193,7 @@ Public Class MainForm
     Public Sub Show()
         Dim frm = New frmMain()
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
 End Class
 

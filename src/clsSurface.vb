@@ -9,10 +9,12 @@ Public Class clsSurface
         modSurface.mUsrR = mUsrR
         Dim aForm As New frmMain
         aForm.ShowDialog()
+        aForm.Dispose()
     End Sub
     Public Shared Sub HTML_Load(mrfCode As String)
         Dim aForm As New frm동의서편집(mrfCode)
         aForm.ShowDialog()
+        aForm.Dispose()
     End Sub
 End Class
 

@@ -1,4 +1,4 @@
-﻿Imports pelnodexModCommon
+Imports pelnodexModCommon
 
 Public Class frm동의서편집
     Implements IForm, pelnodexControls.CsCanvas.Interface.IInkCanvas
@@ -157,8 +157,12 @@ Public Class frm동의서편집
             If emrfModel.image IsNot Nothing Then
                 ecfKey.imageExists = True
                 Dim images As Bitmap() = emrfList.Select(
-                    Function(x) New Bitmap(ImgLoad(pelnodexModCommon.modCommon.DecompressByte_FromByte(x.image)))
-                    ).ToArray()
+                    Function(x)
+                        ' The loaded image is copied, then released.
+                        Using img = ImgLoad(pelnodexModCommon.modCommon.DecompressByte_FromByte(x.image))
+                            Return New Bitmap(img)
+                        End Using
+                    End Function).ToArray()
                 pelnodexControls.CsCanvas.Controller.MainController.Instance.SetBitmapList(images)
                 ' reLoad True skips the prompt and keeps the saved page images just loaded,
                 ' instead of re-rendering them from the sheet.
@@ -229,6 +233,7 @@ Public Class frm동의서편집
         Dim form = New Frm약속코드조회()
         Dim controller As PromiseSearchController = New PromiseSearchController(form, mrfCode, attrName)
         form.ShowDialog()
+        form.Dispose()
 
         If controller.IsValueExists Then
             Dim val As String = CStr(sprForm.Sheets(0).ActiveCell.Value)
