@@ -21,7 +21,7 @@ End Class
 Public Class SettingManager
     Private Const key As String = "TabletPc"
 
-    Private Shared ReadOnly Property IniFIlePath() As String
+    Private Shared ReadOnly Property IniFilePath() As String
         Get
             ' Resolved against the current working directory, not the executable's folder.
             Return IO.Path.Combine(Environment.CurrentDirectory(), "SuClient.ini")
@@ -32,14 +32,14 @@ Public Class SettingManager
         Get
             ' The INI value wins; a blank or whitespace value falls back to the application
             ' setting.
-            Dim iniValue As String = IniFile_Read(IniFIlePath, key, "ComputerName")
-            If Not [String].IsNullOrWhiteSpace(iniValue) Then
+            Dim iniValue As String = IniFile_Read(IniFilePath, key, "ComputerName")
+            If Not String.IsNullOrWhiteSpace(iniValue) Then
                 Return iniValue
             End If
             Return New My.MySettings().link_computerName
         End Get
         Set
-            IniFile_Write(IniFIlePath, key, "ComputerName", value)
+            IniFile_Write(IniFilePath, key, "ComputerName", value)
         End Set
     End Property
 
