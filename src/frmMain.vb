@@ -1,7 +1,6 @@
 Imports pelnodexControls
 Imports pelnodexModCommon
 Imports pelnodexVarSetup.clsVarSetup
-Imports Microsoft.VisualBasic.ApplicationServices
 
 Public Class frmMain
     Implements IForm
@@ -10,7 +9,6 @@ Public Class frmMain
     Private WithEvents tabletDemon As TabletPC.PatientLoadDemon
 
     Private mrfCodeList As New List(Of String) '현재 차트의 동의서 리스트
-    Private isLoading_Patient As Boolean
     Public Sub New()
         InitializeComponent()
         Navigate.FormAdd(Me)
@@ -21,7 +19,6 @@ Public Class frmMain
     End Sub
 
     Private Sub DemonStart()
-        Dim setting As New My.MySettings
         tabletDemon = New TabletPC.PatientLoadDemon(SettingManager.ComputerName)
 
     End Sub
@@ -118,7 +115,7 @@ Public Class frmMain
 
     End Sub
 
-    Private Sub tablet_timer_ChartLoad(info As TabletPC.PatientLoadDemon.Info) Handles tabletDemon.ChartLoad
+    Private Sub tabletDemon_ChartLoad(info As TabletPC.PatientLoadDemon.Info) Handles tabletDemon.ChartLoad
         ClosePatientLoadingMessage()
 
         ' The patient is switched first, then the form opens for today since no date is passed.
