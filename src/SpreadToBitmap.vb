@@ -44,8 +44,8 @@ Public Class SpreadToBitmap
     ''' <param name="mrfCode">동의서코드</param>
     ''' <param name="oldForm">이전서식으로 불러오는지 체크 : 참->이전서식스프레드, 거짓->새서식스프레드</param>
     Private Function OneFormLoad(mrfCode As String, Optional oldForm As Boolean = False) As Boolean
-        Dim filePath = ""
-        Dim file = ""
+        Dim xmlFile = ""
+        Dim fssFile = ""
         Try
             '1) 양식결과,내용 존재여부
             '2) 에디터사용, 폼파일불러오기
@@ -59,17 +59,15 @@ Public Class SpreadToBitmap
             ecfKey.Etc3 = mrf.etc3
             ecfKey.Auto = 0
 
-            If Not oldForm Then ecfKey.Ymd = ecfKey.Ymd
-
             EMRFormData.SetEMRChartFormModel_Injuk(ecfKey)
             EMRFormData.SetEMRChartFormModel_It(ecfKey)
 
-            file = EMRFormData.FssFileCreate(mrf.file, mrfCode, ecfKey.Etc3)
+            fssFile = EMRFormData.FssFileCreate(mrf.file, mrfCode, ecfKey.Etc3)
             If Not oldForm Then
-                EMRFormData.LoadFssFile(spread, file, ecfKey.AllowCellOverFlow)
-                filePath = EMRFormData.XmlFileCreate(mrfCode, mrf.xml)
+                EMRFormData.LoadFssFile(spread, fssFile, ecfKey.AllowCellOverFlow)
+                xmlFile = EMRFormData.XmlFileCreate(mrfCode, mrf.xml)
 
-                EMRFormData.HTML.LoadXmlFile(ecfKey, filePath, mrfCode, spread, "1", mUsrR,
+                EMRFormData.HTML.LoadXmlFile(ecfKey, xmlFile, mrfCode, spread, "1", mUsrR,
                                              0, True, Nothing, ecfKey.Jinchal, ecfKey.Ymd, Nothing)
 
             End If
@@ -80,12 +78,12 @@ Public Class SpreadToBitmap
 
         Catch ex As Exception
             modCommon.ErrLog2(ex.Message, True)
-            EMRFormData.DeleteFiles(file, filePath)
+            EMRFormData.DeleteFiles(fssFile, xmlFile)
             OneFormLoad = False
         End Try
 
         '임시로 폼파일 폴더에 존재하는 불러왔던 파일들 삭제
-        EMRFormData.DeleteFiles(file, filePath)
+        EMRFormData.DeleteFiles(fssFile, xmlFile)
     End Function
 
 End Class

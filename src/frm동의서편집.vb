@@ -44,7 +44,7 @@ Public Class frm동의서편집
         SetView(False)
     End Sub
 
-    Private Sub frmHTML_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frm동의서편집_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         loadChk = True
     End Sub
 
@@ -77,7 +77,7 @@ Public Class frm동의서편집
 
     Private Function OneFormLoad(mrfCode As String, Optional oldForm As Boolean = False) As Boolean
         Dim xmlFile As String = ""
-        Dim htmlFile As String = ""
+        Dim fssFile As String = ""
         Try
             Dim mrfModel As MRFormModel = MRFormData.GetModel(mrfCode, "mrf_name, mrf_etc3, mrf_file, mrf_xml", Nothing)
             If mrfModel.hasData = False Then
@@ -93,14 +93,13 @@ Public Class frm동의서편집
             ' Only a new form takes a YeonNO from GetMaxYeonNO. With oldForm True, the saved
             ' YeonNO and date are kept. Either way the template sheet is loaded.
             If oldForm = False Then
-                ecfKey.Ymd = ecfKey.Ymd
                 ecfKey.YeonNO = EMRFormData.HTML.GetMaxYeonNO(ecfKey.Ymd, mrfCode)
             End If
 
             pelnodexModCommon.EMRFormData.SetEMRChartFormModel_Injuk(ecfKey)
             pelnodexModCommon.EMRFormData.SetEMRChartFormModel_It(ecfKey)
-            htmlFile = EMRFormData.FssFileCreate(mrfModel.file, mrfCode, ecfKey.Etc3)
-            EMRFormData.LoadFssFile(sprForm, htmlFile, ecfKey.AllowCellOverFlow)
+            fssFile = EMRFormData.FssFileCreate(mrfModel.file, mrfCode, ecfKey.Etc3)
+            EMRFormData.LoadFssFile(sprForm, fssFile, ecfKey.AllowCellOverFlow)
 
             xmlFile = EMRFormData.XmlFileCreate(mrfCode, mrfModel.xml)
 
@@ -110,12 +109,12 @@ Public Class frm동의서편집
             OneFormLoad = True
         Catch ex As Exception
             ErrLog2(ex.Message, True)
-            EMRFormData.DeleteFiles({htmlFile, xmlFile})
+            EMRFormData.DeleteFiles({fssFile, xmlFile})
             OneFormLoad = False
         End Try
 
         ' The temporary sheet and XML files are removed whether or not loading succeeded.
-        EMRFormData.DeleteFiles({htmlFile, xmlFile})
+        EMRFormData.DeleteFiles({fssFile, xmlFile})
     End Function
 
     Private Function EMRFormLoad(ecfAuto As Double) As Boolean
@@ -127,7 +126,7 @@ Public Class frm동의서편집
 
     Private Function emrFormsLoad(ecfAuto As Double, mrfCode As String, mrfName As String) As Boolean
         Dim emrfName As String = "EMRF" & mrfCode
-        Dim htmlFile As String = ""
+        Dim fssFile As String = ""
 
         TableExist(myCon, "emrform", "emr", emrfName, True)
         Try
@@ -147,11 +146,11 @@ Public Class frm동의서편집
             ecfKey.Xml = emrfModel.xml
 
             '그린 파일 있으면 읽어서 뿌림
-            htmlFile = EMRFormData.FssFileCreate(emrfModel.file, mrfCode, ecfKey.Etc3)
-            If IO.File.Exists(htmlFile) = False Then
+            fssFile = EMRFormData.FssFileCreate(emrfModel.file, mrfCode, ecfKey.Etc3)
+            If IO.File.Exists(fssFile) = False Then
                 OneFormLoad(mrfCode, True)
             Else
-                EMRFormData.LoadFssFile(sprForm, htmlFile, ecfKey.AllowCellOverFlow)
+                EMRFormData.LoadFssFile(sprForm, fssFile, ecfKey.AllowCellOverFlow)
             End If
 
             If emrfModel.image IsNot Nothing Then
@@ -177,7 +176,7 @@ Public Class frm동의서편집
             emrFormsLoad = False
         End Try
 
-        EMRFormData.DeleteFiles({htmlFile})
+        EMRFormData.DeleteFiles({fssFile})
     End Function
 
     Public Function ecfReadFromAuto(ecfAuto As Double, ByRef oecfKey As EMRChartFormsModel) As Boolean
@@ -207,10 +206,9 @@ Public Class frm동의서편집
             ' Any signature pad that is already open is disposed before a new one is shown.
             signController.Dispose()
 
-            Dim sheet = activeSheet
-            sheet.SetActiveCell(e.Row, e.Column)
+            activeSheet.SetActiveCell(e.Row, e.Column)
             e.Cancel = True
-            signController.Show(Me, sheet.Cells(e.Row, e.Column))
+            signController.Show(Me, activeSheet.Cells(e.Row, e.Column))
         End If
         ShowAttrButtons(attrModel.code, activeSheet.Cells(e.Row, e.Column).Tag)
     End Sub
@@ -244,7 +242,7 @@ Public Class frm동의서편집
             Dim list As List(Of String) = New List(Of String)()
             If val <> "" Then list.Add(val)
             list.Add(controller.Value)
-            sprForm.Sheets(0).ActiveCell.Value = String.Join(vbCrLf, list.ToArray())
+            sprForm.Sheets(0).ActiveCell.Value = String.Join(vbCrLf, list)
         End If
     End Sub
 
