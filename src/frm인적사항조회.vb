@@ -47,14 +47,14 @@ AND (1<>1
         Return result
     End Function
 
-    Private Sub ListLoad(Optional searchText As String = Nothing, Optional limitCount As Integer = 0)
+    Private Sub ListLoad(Optional searchText As String = Nothing, Optional pageIndex As Integer = 0)
         Dim whereQuery = GetWhereQueryFromSearchText(searchText)
         ' A zero page index starts a new search and clears the grid. Any other page appends below
         ' the rows already shown.
-        If limitCount = 0 Then Me.sv.RowCount = 0
+        If pageIndex = 0 Then Me.sv.RowCount = 0
 
         ' The offset is the page index times 50. For example, page 2 reads LIMIT 100, 50.
-        Dim list = GetList(Nothing, "wj_chart, wj_suname, wj_jinchal, wj_sex, wj_birthday, wj_tel, wj_hptel", $"{whereQuery} ORDER BY wj_chart LIMIT {limitCount * spreadViewCount}, {spreadViewCount}", False)
+        Dim list = GetList(Nothing, "wj_chart, wj_suname, wj_jinchal, wj_sex, wj_birthday, wj_tel, wj_hptel", $"{whereQuery} ORDER BY wj_chart LIMIT {pageIndex * spreadViewCount}, {spreadViewCount}", False)
 
         Dim idx = Me.sv.RowCount - 1
 
@@ -81,13 +81,13 @@ AND (1<>1
     End Sub
 
     Private Sub spr_TopChange(sender As Object, e As FarPoint.Win.Spread.TopChangeEventArgs) Handles spr.TopChange
-        Dim CurTopRowIndex = Me.spr.GetViewportBottomRow(0)
+        Dim bottomRowIndex = Me.spr.GetViewportBottomRow(0)
         ' The bottom row index is zero-based, so the last loaded row is RowCount - 1.
-        If Me.sv.RowCount = CurTopRowIndex + 1 Then
+        If Me.sv.RowCount = bottomRowIndex + 1 Then
             ' The page index is rows loaded divided by 50, rounded up so a partly filled last page is not read
             ' again. For example, 100 rows gives page 2, and 120 rows page 3.
             Dim pageIdx = Math.Ceiling(Me.sv.RowCount / spreadViewCount)
-            Me.ListLoad(searchText:=Me.txtSearch.Text?.Trim, limitCount:=pageIdx)
+            Me.ListLoad(searchText:=Me.txtSearch.Text?.Trim, pageIndex:=pageIdx)
         End If
     End Sub
 
