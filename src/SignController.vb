@@ -31,26 +31,26 @@ Public Class SignController
         Dim signCtrl As pelnodexControls.userSign = uSign.UserSign1
         ' The pad's screen position is taken once here; the clamp below keeps using it even if the
         ' pad later moves.
-        Dim s As Point = uSign.UserSign1.PointToScreen(New Point(0, 0))
+        Dim padOrigin As Point = uSign.UserSign1.PointToScreen(New Point(0, 0))
 
         ' Each tick pulls the cursor back inside the pad. Example: pad at (200,150), size 300x100,
         ' cursor at (50,400) becomes (200,250).
         AddHandler focusTimer.Tick, Sub(ss, ee)
                                         Dim loc As Point = Cursor.Position
-                                        If loc.X < s.X Then
-                                            loc.X = s.X
+                                        If loc.X < padOrigin.X Then
+                                            loc.X = padOrigin.X
                                         End If
-                                        If loc.Y < s.Y Then
-                                            loc.Y = s.Y
+                                        If loc.Y < padOrigin.Y Then
+                                            loc.Y = padOrigin.Y
                                         End If
 
-                                        Dim e As Integer = s.X + signCtrl.Width
-                                        Dim b As Integer = s.Y + signCtrl.Height
-                                        If loc.X > e Then
-                                            loc.X = e
+                                        Dim right As Integer = padOrigin.X + signCtrl.Width
+                                        Dim bottom As Integer = padOrigin.Y + signCtrl.Height
+                                        If loc.X > right Then
+                                            loc.X = right
                                         End If
-                                        If loc.Y > b Then
-                                            loc.Y = b
+                                        If loc.Y > bottom Then
+                                            loc.Y = bottom
                                         End If
 
                                         Cursor.Position = loc

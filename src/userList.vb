@@ -1,4 +1,3 @@
-Imports DevComponents.Editors.DateTimeAdv
 Imports pelnodexModCommon
 
 Public Class userList
@@ -82,7 +81,6 @@ Public Class userList
     End Sub
 
     'ScrollController 관련  시작
-    Dim pnlAutoScrollVisible As Boolean
     Dim scrollController As DragToScrollController
 
     Public Structure ItemValue

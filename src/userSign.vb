@@ -63,7 +63,7 @@ Public Class UserDateTimeInput
         End Set
     End Property
 
-    Private Sub userDateTimeInput_MouseClick(sender As Object, e As MouseEventArgs) Handles Me.MouseUp
+    Private Sub UserDateTimeInput_MouseUp(sender As Object, e As MouseEventArgs) Handles Me.MouseUp
         ' Alt+Down opens the calendar; with typing and the drop-down button disabled, a click is
         ' the only way in.
         SendKeys.Send("%{DOWN}")
