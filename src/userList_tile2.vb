@@ -29,7 +29,7 @@ Public Class userList_tile2
         Set(value As String)
             ' The label shows the value passed through sFormat, while Ymd returns the raw string
             ' as given.
-            lblYmd.Text = CStr(sFormat(value, "0000년 00월 00일"))
+            lblYmd.Text = sFormat(value, "0000년 00월 00일")
             _ymd = value
         End Set
     End Property
