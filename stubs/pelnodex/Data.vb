@@ -14,7 +14,7 @@ Namespace pelnodexModCommon
             Dim ps As New List(Of Object)
             Dim c = Db.Cond(ps, Keys, If(auto = 0, Nothing, CObj(auto)), user, chart, ymd, mrfCode, yeonNo, etc4)
             Dim sql = $"SELECT {If(distinct, "DISTINCT ", "")}{fields} FROM emrchartforms WHERE 1=1{c} {where}{If(limit > 0, " LIMIT " & limit, "")}"
-            Return Db.Q(sql, ps.ToArray()).Rows.Cast(Of DataRow).Select(AddressOf EMRChartFormsModel.From).ToList()
+            Return Db.Query(sql, ps.ToArray()).Rows.Cast(Of DataRow).Select(AddressOf EMRChartFormsModel.From).ToList()
         End Function
 
         ' The model of auto (Auto 0 when there is none).
@@ -41,29 +41,29 @@ Namespace pelnodexModCommon
             Dim c = Db.Cond(ps, "emrf_ecfauto, emrf_auto, emrf_chart", If(ecfAuto = 0, Nothing, CObj(ecfAuto)),
                 If(auto = 0, Nothing, CObj(auto)), chart)
             Dim sql = $"SELECT {If(distinct, "DISTINCT ", "")}{fields} FROM {Tbl("emrf" & mrfCode)} WHERE 1=1{c} {where}{If(Val(limit) > 0, " LIMIT " & Val(limit), "")}"
-            Return Db.Q(sql, ps.ToArray()).Rows.Cast(Of DataRow).Select(Function(r) New EMRF_Model With {
-                .auto = Val(Db.S(r, "emrf_auto")), .ecfAuto = Val(Db.S(r, "emrf_ecfauto")), .chart = Db.S(r, "emrf_chart"),
-                .ymd = Db.S(r, "emrf_ymd"), .dup = Val(Db.S(r, "emrf_dup")), .etc1 = Db.S(r, "emrf_etc1"),
-                .etc2 = Db.S(r, "emrf_etc2"), .user = Db.S(r, "emrf_user"), .xml = Db.S(r, "emrf_xml"),
-                .file = Db.B(r, "emrf_file"), .image = Db.B(r, "emrf_image")}).ToList()
+            Return Db.Query(sql, ps.ToArray()).Rows.Cast(Of DataRow).Select(Function(r) New EMRF_Model With {
+                .auto = Val(Db.Field(r, "emrf_auto")), .ecfAuto = Val(Db.Field(r, "emrf_ecfauto")), .chart = Db.Field(r, "emrf_chart"),
+                .ymd = Db.Field(r, "emrf_ymd"), .dup = Val(Db.Field(r, "emrf_dup")), .etc1 = Db.Field(r, "emrf_etc1"),
+                .etc2 = Db.Field(r, "emrf_etc2"), .user = Db.Field(r, "emrf_user"), .xml = Db.Field(r, "emrf_xml"),
+                .file = Db.Bytes(r, "emrf_file"), .image = Db.Bytes(r, "emrf_image")}).ToList()
         End Function
     End Class
 
     Public Class MRFormData
         Public Shared Function GetModel(mrfCode As String, Optional fields As String = "*", Optional where As String = "") As MRFormModel
-            Dim t = Db.Q($"SELECT {fields} FROM mrform WHERE mrf_code = @p0 {where}", mrfCode)
+            Dim t = Db.Query($"SELECT {fields} FROM mrform WHERE mrf_code = @p0 {where}", mrfCode)
             If t.Rows.Count = 0 Then Return New MRFormModel
             Dim r = t.Rows(0)
-            Return New MRFormModel With {.hasData = True, .code = mrfCode, .name = Db.S(r, "mrf_name"), .kind = Db.S(r, "mrf_kind"),
-                .etc3 = Db.S(r, "mrf_etc3"), .users = Db.S(r, "mrf_users"), .xml = Db.S(r, "mrf_xml"), .file = Db.B(r, "mrf_file")}
+            Return New MRFormModel With {.hasData = True, .code = mrfCode, .name = Db.Field(r, "mrf_name"), .kind = Db.Field(r, "mrf_kind"),
+                .etc3 = Db.Field(r, "mrf_etc3"), .users = Db.Field(r, "mrf_users"), .xml = Db.Field(r, "mrf_xml"), .file = Db.Bytes(r, "mrf_file")}
         End Function
     End Class
 
     Public Class MrAttrData
         Public Shared Function GetModel(code As String) As MrAttrModel
-            Dim t = Db.Q("SELECT * FROM mrattr WHERE mrattr_code = @p0", code)
+            Dim t = Db.Query("SELECT * FROM mrattr WHERE mrattr_code = @p0", code)
             If t.Rows.Count = 0 Then Return New MrAttrModel
-            Return New MrAttrModel With {.code = code, .name = Db.S(t.Rows(0), "mrattr_name"), .type = Db.S(t.Rows(0), "mrattr_type")}
+            Return New MrAttrModel With {.code = code, .name = Db.Field(t.Rows(0), "mrattr_name"), .type = Db.Field(t.Rows(0), "mrattr_type")}
         End Function
 
         ' The attribute whose code is the Tag of the active sheet's cell.
@@ -76,18 +76,18 @@ Namespace pelnodexModCommon
 
     Public Class MrattrsitemData
         Public Shared Function GetModel(fields As String, where As String) As MrattrsitemModel
-            Dim t = Db.Q($"SELECT {fields} FROM mrattrsitem WHERE 1=1 {where}")
+            Dim t = Db.Query($"SELECT {fields} FROM mrattrsitem WHERE 1=1 {where}")
             If t.Rows.Count = 0 Then Return New MrattrsitemModel
-            Return New MrattrsitemModel With {.code = Db.S(t.Rows(0), "mrai_code"), .item = Db.S(t.Rows(0), "mrai_item")}
+            Return New MrattrsitemModel With {.code = Db.Field(t.Rows(0), "mrai_code"), .item = Db.Field(t.Rows(0), "mrai_item")}
         End Function
     End Class
 
     Public Class MrsoData
         ' The promise codes of a form code and cell attribute, by code.
         Public Shared Function GetList(mrfCode As String, attrCode As String) As List(Of MrsoModel)
-            Return Db.Q("SELECT mrso_code, mrso_text FROM mrso WHERE mrso_mrfcode = @p0 AND mrso_attrcode = @p1 ORDER BY mrso_code, mrso_auto",
+            Return Db.Query("SELECT mrso_code, mrso_text FROM mrso WHERE mrso_mrfcode = @p0 AND mrso_attrcode = @p1 ORDER BY mrso_code, mrso_auto",
                 mrfCode, attrCode).Rows.Cast(Of DataRow).Select(Function(r) New MrsoModel With {
-                .code = Db.S(r, "mrso_code"), .text = Db.S(r, "mrso_text")}).ToList()
+                .code = Db.Field(r, "mrso_code"), .text = Db.Field(r, "mrso_text")}).ToList()
         End Function
     End Class
 
@@ -96,20 +96,20 @@ Namespace pelnodexModCommon
         Public Shared Function GetList(chart As Object, fields As String, where As String, distinct As Boolean) As List(Of WjModel)
             Dim ps As New List(Of Object)
             Dim c = Db.Cond(ps, "wj_chart", chart)
-            Return Db.Q($"SELECT {If(distinct, "DISTINCT ", "")}{fields} FROM wj WHERE 1=1{c} {where}", ps.ToArray()).Rows.Cast(Of DataRow).Select(
-                Function(r) New WjModel With {.chart = Db.S(r, "wj_chart"), .suname = Db.S(r, "wj_suname"),
-                .jinchal = Db.S(r, "wj_jinchal"), .sex = Db.S(r, "wj_sex"), .birthday = Db.S(r, "wj_birthday"), .tel = Db.S(r, "wj_tel"),
-                .hptel = Db.S(r, "wj_hptel"), .saup = Db.S(r, "wj_saup"), .weibgu = Db.S(r, "wj_weibgu")}).ToList()
+            Return Db.Query($"SELECT {If(distinct, "DISTINCT ", "")}{fields} FROM wj WHERE 1=1{c} {where}", ps.ToArray()).Rows.Cast(Of DataRow).Select(
+                Function(r) New WjModel With {.chart = Db.Field(r, "wj_chart"), .suname = Db.Field(r, "wj_suname"),
+                .jinchal = Db.Field(r, "wj_jinchal"), .sex = Db.Field(r, "wj_sex"), .birthday = Db.Field(r, "wj_birthday"), .tel = Db.Field(r, "wj_tel"),
+                .hptel = Db.Field(r, "wj_hptel"), .saup = Db.Field(r, "wj_saup"), .weibgu = Db.Field(r, "wj_weibgu")}).ToList()
         End Function
     End Class
 
     Public Class BhData
         ' The last visit of chart up to ymd.
         Public Shared Function GetModel_LastYmd(chart As String, ymd As String, Optional fields As String = "*") As BhModel
-            Dim t = Db.Q($"SELECT {fields} FROM bh WHERE bh_chart = @p0 AND bh_ymd <= @p1 ORDER BY bh_ymd DESC, bh_auto DESC LIMIT 1", chart, ymd)
+            Dim t = Db.Query($"SELECT {fields} FROM bh WHERE bh_chart = @p0 AND bh_ymd <= @p1 ORDER BY bh_ymd DESC, bh_auto DESC LIMIT 1", chart, ymd)
             If t.Rows.Count = 0 Then Return New BhModel
             Dim r = t.Rows(0)
-            Return New BhModel With {.chart = Db.S(r, "bh_chart"), .ymd = Db.S(r, "bh_ymd"), .yuhyung = Db.S(r, "bh_yuhyung"), .jinchal = Db.S(r, "bh_jinchal")}
+            Return New BhModel With {.chart = Db.Field(r, "bh_chart"), .ymd = Db.Field(r, "bh_ymd"), .yuhyung = Db.Field(r, "bh_yuhyung"), .jinchal = Db.Field(r, "bh_jinchal")}
         End Function
     End Class
 

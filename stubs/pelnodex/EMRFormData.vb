@@ -13,9 +13,9 @@ Namespace pelnodexModCommon
 
         ' The forms open to userId (mrf_users lists it, or is empty), by code; ymd is the day asked for.
         Public Shared Function GetMrFormList(ymd As String, userId As String, Optional where As String = "") As List(Of EMRFormModel)
-            Return Db.Q($"SELECT mrf_code, mrf_name FROM mrform WHERE (IFNULL(mrf_users, '') = '' OR FIND_IN_SET(@p0, REPLACE(mrf_users, ' ', ''))) {where} ORDER BY mrf_code",
+            Return Db.Query($"SELECT mrf_code, mrf_name FROM mrform WHERE (IFNULL(mrf_users, '') = '' OR FIND_IN_SET(@p0, REPLACE(mrf_users, ' ', ''))) {where} ORDER BY mrf_code",
                 If(userId, "")).Rows.Cast(Of DataRow).Select(Function(r) New EMRFormModel With {
-                .mrfCode = Db.S(r, "mrf_code"), .mrfName = Db.S(r, "mrf_name")}).ToList()
+                .mrfCode = Db.Field(r, "mrf_code"), .mrfName = Db.Field(r, "mrf_name")}).ToList()
         End Function
 
         Private Shared Function TempFile(bytes As Byte(), name As String) As String
@@ -66,8 +66,8 @@ Namespace pelnodexModCommon
                     mode As String, user As userRecord, startRow As Integer, fill As Boolean, a As Object, jinchal As String,
                     ymd As String, b As Object)
                 If Not fill Then Return
-                Dim names = Db.Q("SELECT mrattr_code, mrattr_name FROM mrattr").Rows.Cast(Of DataRow).ToDictionary(
-                    Function(r) Db.S(r, "mrattr_code"), Function(r) LCase(Db.S(r, "mrattr_name")), StringComparer.OrdinalIgnoreCase)
+                Dim names = Db.Query("SELECT mrattr_code, mrattr_name FROM mrattr").Rows.Cast(Of DataRow).ToDictionary(
+                    Function(r) Db.Field(r, "mrattr_code"), Function(r) LCase(Db.Field(r, "mrattr_name")), StringComparer.OrdinalIgnoreCase)
                 For i = 0 To spread.Sheets.Count - 1
                     Dim sv = spread.Sheets(i)
                     For r = startRow To sv.RowCount - 1
@@ -91,7 +91,7 @@ Namespace pelnodexModCommon
 
             ' The next sequence number of that form on that date.
             Public Shared Function GetMaxYeonNO(ymd As String, mrfCode As String) As Integer
-                Return CInt(Db.V("SELECT IFNULL(MAX(ecf_yeonno), 0) + 1 FROM emrchartforms WHERE ecf_ymd = @p0 AND ecf_mrfcode = @p1", ymd, mrfCode))
+                Return CInt(Db.Scalar("SELECT IFNULL(MAX(ecf_yeonno), 0) + 1 FROM emrchartforms WHERE ecf_ymd = @p0 AND ecf_mrfcode = @p1", ymd, mrfCode))
             End Function
 
             Public Shared Sub SetEMRChartFormModel_MRFormSetting(ByRef ecf As EMRChartFormsModel, mrfCode As String)
@@ -109,7 +109,7 @@ Namespace pelnodexModCommon
             End Function
 
             Private Shared Sub Log(con As MySqlConnection, ecf As EMRChartFormsModel, user As userRecord, action As String, file As Byte(), xml As String)
-                X(con, $"INSERT INTO {Tbl("emrflog" & ecf.mrfCode)} (emrf_ecfauto, emrf_chart, emrf_ymd, emrf_etc1, emrf_etc2, emrf_user, emrf_file, emrf_xml) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7)",
+                Execute(con, $"INSERT INTO {Tbl("emrflog" & ecf.mrfCode)} (emrf_ecfauto, emrf_chart, emrf_ymd, emrf_etc1, emrf_etc2, emrf_user, emrf_file, emrf_xml) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7)",
                     ecf.Auto, ecf.Chart, ecf.Ymd, ecf.YeonNO, action, user.ID, file, xml)
             End Sub
 
@@ -130,17 +130,17 @@ Namespace pelnodexModCommon
                     con.Open()
                     Dim tr = con.BeginTransaction()
                     If auto = 0 Then
-                        auto = X(con, "INSERT INTO emrchartforms (ecf_chart, ecf_ymd, ecf_mrfcode, ecf_mrfname, ecf_yeonno, ecf_etc3, ecf_etc4, ecf_user) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7)",
+                        auto = Execute(con, "INSERT INTO emrchartforms (ecf_chart, ecf_ymd, ecf_mrfcode, ecf_mrfname, ecf_yeonno, ecf_etc3, ecf_etc4, ecf_user) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7)",
                             ecf.Chart, ymd, ecf.mrfCode, ecf.mrfName, ecf.YeonNO, ecf.Etc3, ecf.complete, user.ID)
                     Else
-                        X(con, "UPDATE emrchartforms SET ecf_mrfname = @p0, ecf_yeonno = @p1, ecf_etc3 = @p2, ecf_etc4 = @p3, ecf_user = @p4 WHERE ecf_auto = @p5",
+                        Execute(con, "UPDATE emrchartforms SET ecf_mrfname = @p0, ecf_yeonno = @p1, ecf_etc3 = @p2, ecf_etc4 = @p3, ecf_user = @p4 WHERE ecf_auto = @p5",
                             ecf.mrfName, ecf.YeonNO, ecf.Etc3, ecf.complete, user.ID, auto)
                     End If
                     ecf.Auto = auto
                     ecf.Etc4 = ecf.complete
-                    X(con, $"DELETE FROM {t} WHERE emrf_ecfauto = @p0", auto)
+                    Execute(con, $"DELETE FROM {t} WHERE emrf_ecfauto = @p0", auto)
                     For i = 0 To pages.Length - 1
-                        X(con, $"INSERT INTO {t} (emrf_ecfauto, emrf_chart, emrf_ymd, emrf_dup, emrf_etc1, emrf_user, emrf_file, emrf_xml, emrf_image) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7, @p8)",
+                        Execute(con, $"INSERT INTO {t} (emrf_ecfauto, emrf_chart, emrf_ymd, emrf_dup, emrf_etc1, emrf_user, emrf_file, emrf_xml, emrf_image) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7, @p8)",
                             auto, ecf.Chart, ymd, i, ecf.YeonNO, user.ID, If(i = 0, file, Nothing), If(i = 0, ecf.Xml, Nothing), Png(pages(i)))
                     Next
                     If writeLog Then Log(con, ecf, user, "SAVE", file, ecf.Xml)
@@ -166,8 +166,8 @@ Namespace pelnodexModCommon
                 Using con As New MySqlConnection(myCon)
                     con.Open()
                     Dim tr = con.BeginTransaction()
-                    X(con, "DELETE FROM emrchartforms WHERE ecf_auto = @p0", auto)
-                    X(con, $"DELETE FROM {t} WHERE emrf_ecfauto = @p0", auto)
+                    Execute(con, "DELETE FROM emrchartforms WHERE ecf_auto = @p0", auto)
+                    Execute(con, $"DELETE FROM {t} WHERE emrf_ecfauto = @p0", auto)
                     Log(con, ecf, user, "DELETE", Nothing, Nothing)
                     tr.Commit()
                 End Using

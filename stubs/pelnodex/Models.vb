@@ -8,10 +8,10 @@ Namespace pelnodexModCommon
         Public AllowCellOverFlow, imageExists As Boolean
 
         Friend Shared Function From(r As DataRow) As EMRChartFormsModel
-            Return New EMRChartFormsModel With {.Auto = Val(Db.S(r, "ecf_auto")), .Chart = Db.S(r, "ecf_chart"),
-                .Ymd = Db.S(r, "ecf_ymd"), .mrfCode = Db.S(r, "ecf_mrfcode"), .mrfName = Db.S(r, "ecf_mrfname"),
-                .YeonNO = Db.S(r, "ecf_yeonno"), .Etc3 = Db.S(r, "ecf_etc3"), .Etc4 = Db.S(r, "ecf_etc4"),
-                .complete = .Etc4, .User = Db.S(r, "ecf_user")}
+            Return New EMRChartFormsModel With {.Auto = Val(Db.Field(r, "ecf_auto")), .Chart = Db.Field(r, "ecf_chart"),
+                .Ymd = Db.Field(r, "ecf_ymd"), .mrfCode = Db.Field(r, "ecf_mrfcode"), .mrfName = Db.Field(r, "ecf_mrfname"),
+                .YeonNO = Db.Field(r, "ecf_yeonno"), .Etc3 = Db.Field(r, "ecf_etc3"), .Etc4 = Db.Field(r, "ecf_etc4"),
+                .complete = .Etc4, .User = Db.Field(r, "ecf_user")}
         End Function
     End Structure
 

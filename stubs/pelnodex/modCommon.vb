@@ -33,7 +33,7 @@ Namespace pelnodexModCommon
             Dim why = ""
             If user.ID = "" Then
                 why = "로그인한 사용자가 없습니다."
-            ElseIf Val(Db.V($"SELECT {col} FROM userauth WHERE ua_user = @p0 AND ua_menu = @p1", user.ID, menu)) = 0 Then
+            ElseIf Val(Db.Scalar($"SELECT {col} FROM userauth WHERE ua_user = @p0 AND ua_menu = @p1", user.ID, menu)) = 0 Then
                 why = $"[{menu}] {If(col = "ua_d", "삭제", "저장")} 권한이 없습니다."
             End If
             If why <> "" AndAlso showMsg Then CsMsg.Show("알림", why, "확인", Nothing, Nothing, 0)
@@ -86,11 +86,11 @@ Namespace pelnodexModCommon
         End Function
 
         Public Function jinchalMyungSeek2(jinchal As String, ymd As String, a As String, b As String, c As String, d As String) As String
-            Return Db.V("SELECT jc_name FROM jinchal WHERE jc_code = @p0", jinchal)
+            Return Db.Scalar("SELECT jc_name FROM jinchal WHERE jc_code = @p0", jinchal)
         End Function
 
         Public Function CodeMyungSeek(kind As String, code As String, a As Boolean, b As String, c As Boolean) As String
-            Return Db.V("SELECT cd_name FROM codes WHERE cd_kind = @p0 AND cd_code = @p1", kind, code)
+            Return Db.Scalar("SELECT cd_name FROM codes WHERE cd_kind = @p0 AND cd_code = @p1", kind, code)
         End Function
 
         ' Finds key in section: its line index or -1; insertAt = where a new key of that section goes (-1: no section).
@@ -189,24 +189,24 @@ Namespace pelnodexModCommon
 
     ' Short-lived pooled connections; values go in as @p0, @p1, ...
     Friend Module Db
-        Private Function Pars(vals As Object()) As MySqlParameter()
+        Private Function Parameters(vals As Object()) As MySqlParameter()
             Return vals.Select(Function(v, i) New MySqlParameter("@p" & i, If(v, DBNull.Value))).ToArray()
         End Function
 
-        Function Q(sql As String, ParamArray vals As Object()) As DataTable
-            Return MySqlHelper.ExecuteDataset(myCon, sql, Pars(vals)).Tables(0)
+        Function Query(sql As String, ParamArray vals As Object()) As DataTable
+            Return MySqlHelper.ExecuteDataset(myCon, sql, Parameters(vals)).Tables(0)
         End Function
 
         ' The first value as text, "" when there is none.
-        Function V(sql As String, ParamArray vals As Object()) As String
-            Dim o = MySqlHelper.ExecuteScalar(myCon, sql, Pars(vals))
+        Function Scalar(sql As String, ParamArray vals As Object()) As String
+            Dim o = MySqlHelper.ExecuteScalar(myCon, sql, Parameters(vals))
             Return If(o Is Nothing OrElse IsDBNull(o), "", CStr(o))
         End Function
 
         ' Runs sql on an open connection; returns the new AUTO_INCREMENT id of an INSERT.
-        Function X(con As MySqlConnection, sql As String, ParamArray vals As Object()) As Long
+        Function Execute(con As MySqlConnection, sql As String, ParamArray vals As Object()) As Long
             Using cmd As New MySqlCommand(sql, con)
-                cmd.Parameters.AddRange(Pars(vals))
+                cmd.Parameters.AddRange(Parameters(vals))
                 cmd.ExecuteNonQuery()
                 Return cmd.LastInsertedId
             End Using
@@ -225,11 +225,11 @@ Namespace pelnodexModCommon
         End Function
 
         ' Column text of a row, "" when the column was not selected or is NULL.
-        Function S(r As DataRow, col As String) As String
+        Function Field(r As DataRow, col As String) As String
             Return If(r.Table.Columns.Contains(col) AndAlso Not r.IsNull(col), CStr(r(col)), "")
         End Function
 
-        Function B(r As DataRow, col As String) As Byte()
+        Function Bytes(r As DataRow, col As String) As Byte()
             Return If(r.Table.Columns.Contains(col) AndAlso Not r.IsNull(col), CType(r(col), Byte()), Nothing)
         End Function
     End Module
