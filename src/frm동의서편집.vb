@@ -87,12 +87,11 @@ Public Class frm동의서편집
             ecfKey.mrfCode = mrfCode
             ecfKey.mrfName = mrfModel.name
             ecfKey.Etc3 = mrfModel.etc3
-            ' Auto 0 marks a new form as unsaved; a saved form (oldForm True) keeps its record key.
-            If oldForm = False Then ecfKey.Auto = 0
-
-            ' Only a new form takes a YeonNO from GetMaxYeonNO. With oldForm True, the saved
-            ' YeonNO and date are kept. Either way the template sheet is loaded.
+            ' Auto 0 marks a new form as unsaved, and only a new form takes a YeonNO from
+            ' GetMaxYeonNO. With oldForm True, the saved record key, YeonNO and date are kept.
+            ' Either way the template sheet is loaded.
             If oldForm = False Then
+                ecfKey.Auto = 0
                 ecfKey.YeonNO = EMRFormData.HTML.GetMaxYeonNO(ecfKey.Ymd, mrfCode)
             End If
 
